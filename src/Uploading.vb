@@ -43,7 +43,7 @@ Module Uploading
             'secure  STARTTLS    587      465      1,2
         End If
 
-        MM.Port = 587
+        MM.Port = pPort
         MM.Host = pHost
         MM.EnableSsl = True
         Mailmsg.From = New System.Net.Mail.MailAddress(pFrom)

@@ -4,9 +4,9 @@
 # - SMTP: smtp.py beside this script on Debian's aiosmtpd, localhost:2525 with STARTTLS; mail lands in /srv/lorvetor/Maildir.
 set -e
 here=$(dirname "$(readlink -f "$0")")
-pkgs=""
-for p in python3-pyftpdlib python3-aiosmtpd openssl ca-certificates-mono; do dpkg -s $p >/dev/null 2>&1 || pkgs="$pkgs $p"; done
-[ -z "$pkgs" ] || { apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q $pkgs; } >/dev/null
+export DEBIAN_FRONTEND=noninteractive
+pkgs="python3-pyftpdlib python3-aiosmtpd openssl ca-certificates-mono"
+apt-get install -y -q $pkgs >/dev/null 2>&1 || { apt-get update -q && apt-get install -y -q $pkgs; } >/dev/null
 grep -q "^127.0.0.1 lorvetor.example$" /etc/hosts || echo "127.0.0.1 lorvetor.example" >> /etc/hosts
 mkdir -p /srv/lorvetor/ftp/FTP/TroubleShooting
 pgrep -f "pyftpdlib -i 127.0.0.1" >/dev/null || nohup /usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p 21 -w \

@@ -73,12 +73,15 @@ Module FTPUpload
             Try
                 fileStream = request.GetRequestStream()
             Catch ex As Exception
-                pOutReason = "FTP upload failed (" & Ern & ")." & vbCrLf & "Please use another method to send the file below to support@lorvetor.example " & vbCrLf & pFFn
+                pOutReason = "FTP upload failed (" & ex.Message & ")." & vbCrLf & "Please use another method to send the file below to support@lorvetor.example " & vbCrLf & pFFn
                 MsgBox(pOutReason)
                 Exit Function
             End Try
-            fileStream.Write(excelFile, 0, excelFile.Length)
-            fileStream.Close()
+            Try
+                fileStream.Write(excelFile, 0, excelFile.Length)
+            Finally
+                fileStream.Close()
+            End Try
             ' Reading the response after closing the stream completes the transfer and gives the
             ' server's status text.
             Dim ftpResponse As System.Net.FtpWebResponse = request.GetResponse()

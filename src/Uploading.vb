@@ -45,7 +45,8 @@ Module Uploading
 
         MM.Port = pPort
         MM.Host = pHost
-        MM.EnableSsl = True
+        MM.EnableSsl = pDoSSL
+        If pPWD <> "" Then MM.Credentials = New System.Net.NetworkCredential(pFrom, pPWD)
         Mailmsg.From = New System.Net.Mail.MailAddress(pFrom)
         Mailmsg.To.Add(pTo)
         Mailmsg.Subject = pSubject

@@ -5,7 +5,7 @@ Public Class frmMain
 
     Private Sub btnMail_Click(sender As Object, e As EventArgs) Handles btnMail.Click
         Dim reason As String = ""
-        If SendMail(txtFrom.Text, "support@lorvetor.example", "TroubleShooting", txtFile.Text, "", txtFile.Text, txtHost.Text, txtPort.Text, False, reason) Then
+        If SendMail(txtFrom.Text, "support@lorvetor.example", "TroubleShooting", txtFile.Text, "", txtFile.Text, txtHost.Text, txtPort.Text, True, reason) Then
             MsgBox("Mail sent")
         Else
             MsgBox(reason)

@@ -1,7 +1,8 @@
 #!/usr/bin/env bash
 # Starts the stand-ins for the support servers, which can't be reached here (safe to run twice):
 # - FTP: Debian's pyftpdlib on 127.0.0.1:21 for lorvetor.example, uploads land in /srv/lorvetor/ftp/FTP/TroubleShooting/.
-# - SMTP: smtp.py beside this script on Debian's aiosmtpd, localhost:2525 with STARTTLS; mail lands in /srv/lorvetor/Maildir.
+# - SMTP: smtp.py beside this script on Debian's aiosmtpd, localhost:2525 with STARTTLS and :2526 with a login;
+#   mail lands in /srv/lorvetor/Maildir.
 set -e
 here=$(dirname "$(readlink -f "$0")")
 export DEBIAN_FRONTEND=noninteractive
@@ -19,5 +20,5 @@ if [ ! -f smtp.crt ]; then
   cert-sync --user smtp.crt >/dev/null
 fi
 pgrep -f "$here/smtp.py" >/dev/null || nohup /usr/bin/python3 "$here/smtp.py" \
-  /srv/lorvetor/Maildir smtp.crt smtp.key >/tmp/lorvetor-smtp.log 2>&1 &
+  /srv/lorvetor/Maildir smtp.crt smtp.key user@example.org smtp-password >/tmp/lorvetor-smtp.log 2>&1 &
 sleep 1

@@ -23,8 +23,8 @@ Public Class SendMailTests
 End Class
 
 Public Class SendMailRuleTests
-    Function Send(ByRef pReason As String, Optional pPort As String = "2525") As Boolean
-        Return SendMail("user@example.org", "support@lorvetor.example", "Rule", "Body", , , "localhost", pPort, , pReason)
+    Function Send(ByRef pReason As String, Optional pPort As String = "2525", Optional pPWD As String = "") As Boolean
+        Return SendMail("user@example.org", "support@lorvetor.example", "Rule", "Body", pPWD, , "localhost", pPort, , pReason)
     End Function
 
     <Fact>
@@ -46,9 +46,10 @@ Public Class SendMailRuleTests
     End Sub
 
     <Fact>
-    Sub UnreachableServerGivesSendFailure()
+    Sub PortSslFlagAndPasswordAreUsed()
         Dim reason = ""
         TroubleShooting.My.MyProject.Forms.frmMain.cboSendType.Text = "Gmail"
+        Assert.True(Send(reason, "2526", "smtp-password"), reason)
         Assert.False(Send(reason, "2"))
         Assert.StartsWith("Send failure: ", reason)
     End Sub

@@ -65,6 +65,9 @@ Module Uploading
             If ex.InnerException IsNot Nothing Then
                 pOutReason = pOutReason & " " & ex.InnerException.Message
             End If
+        Finally
+            Mailmsg.Dispose()
+            MM.Dispose()
         End Try
 
     End Function

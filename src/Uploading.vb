@@ -43,19 +43,19 @@ Module Uploading
             'secure  STARTTLS    587      465      1,2
         End If
 
-        MM.Port = pPort
-        MM.Host = pHost
-        MM.EnableSsl = pDoSSL
-        If pPWD <> "" Then MM.Credentials = New System.Net.NetworkCredential(pFrom, pPWD)
-        Mailmsg.From = New System.Net.Mail.MailAddress(pFrom)
-        Mailmsg.To.Add(pTo)
-        Mailmsg.Subject = pSubject
-        Mailmsg.Body = pBody
-        Mailmsg.IsBodyHtml = False
-        If Not pAttach = "" Then
-            Mailmsg.Attachments.Add(New System.Net.Mail.Attachment(pAttach))
-        End If
         Try
+            MM.Port = pPort
+            MM.Host = pHost
+            MM.EnableSsl = pDoSSL
+            If pPWD <> "" Then MM.Credentials = New System.Net.NetworkCredential(pFrom, pPWD)
+            Mailmsg.From = New System.Net.Mail.MailAddress(pFrom)
+            Mailmsg.To.Add(pTo)
+            Mailmsg.Subject = pSubject
+            Mailmsg.Body = pBody
+            Mailmsg.IsBodyHtml = False
+            If Not pAttach = "" Then
+                Mailmsg.Attachments.Add(New System.Net.Mail.Attachment(pAttach))
+            End If
             ''Send method throws an exception if the email is in any way invalid.
             MM.Send(Mailmsg)
             Return True

@@ -50,6 +50,7 @@ Public Class SendMailRuleTests
         Dim reason = ""
         TroubleShooting.My.MyProject.Forms.frmMain.cboSendType.Text = "Gmail"
         Assert.True(Send(reason, "2526", "smtp-password"), reason)
+        Assert.False(Send(reason, "x"))
         Assert.False(Send(reason, "2"))
         Assert.StartsWith("Send failure: ", reason)
     End Sub

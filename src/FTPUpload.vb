@@ -12,9 +12,7 @@ Module FTPUpload
         '*/FTP Upload Log file 
         ' pConvertName = for logfiles, replace : with _ as : is an invalid character,
         '                save file as short name + suffix 200 max
-        Dim dd As Integer
         Dim ShortN As String = ""
-        dd = Format(Today, "dd")
         pOutReason = ""
         Dim FilenameOnly As String = ""
         Dim pBits() As String
@@ -41,7 +39,6 @@ Module FTPUpload
                 FilenameOnly = Linq.Enumerable.Last(pBits)
             End If
 
-            Dim LogFile As String = FilenameOnly
             ShortN = FilenameOnly
             Dim PPW As String = "<ftp-password>"
             Dim USERNAME As String = "TroubleShooting"
@@ -50,7 +47,7 @@ Module FTPUpload
                 ' "C__Logs_a.log". Over 200 characters it falls back to the bare file name.
                 ShortN = pFFn.Replace(":", "_").Replace("\", "_") ' FIX: Set shd be valid file name
                 If ShortN.Length > 200 Then
-                    ShortN = LogFile
+                    ShortN = FilenameOnly
                 End If
             End If
 
@@ -98,7 +95,6 @@ Module FTPUpload
                 pOutReason = pOutReason & " " & ex.InnerException.Message
             End If
 
-            Dim stkt As String = Right(ex.StackTrace, 10)
             ' In testing, execution breaks here before the message is shown.
             If MyTesting Then
                 Stop

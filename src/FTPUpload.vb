@@ -15,10 +15,10 @@ Module FTPUpload
         Dim ShortN As String = ""
         pOutReason = ""
         Dim FilenameOnly As String = ""
-        Dim pBits() As String
+        Dim PathBits() As String
         Dim PBC As Integer
-        pBits = Split(pFFn, "\")
-        PBC = pBits.Length
+        PathBits = Split(pFFn, "\")
+        PBC = PathBits.Length
         Try
             If PBC < 1 Then
                 pOutReason = "File name missing "
@@ -33,10 +33,10 @@ Module FTPUpload
 
             ' A leading underscore is dropped from the uploaded name, so "_trace.log" is stored as
             ' "trace.log". Mid is 1-based.
-            If Linq.Enumerable.Last(pBits).StartsWith("_") Then
-                FilenameOnly = Mid(Linq.Enumerable.Last(pBits), 2)
+            If PathBits.Last().StartsWith("_") Then
+                FilenameOnly = Mid(PathBits.Last(), 2)
             Else
-                FilenameOnly = Linq.Enumerable.Last(pBits)
+                FilenameOnly = PathBits.Last()
             End If
 
             ShortN = FilenameOnly
@@ -63,7 +63,7 @@ Module FTPUpload
             'Specify the credentials of the FTP server
             request.Credentials = New System.Net.NetworkCredential(USERNAME, PPW)
             ' The whole file is read into memory before the connection opens.
-            Dim excelFile As Byte() = System.IO.File.ReadAllBytes(pFFn)
+            Dim fileBytes As Byte() = System.IO.File.ReadAllBytes(pFFn)
             Dim fileStream As System.IO.Stream
             ' If the stream cannot be opened, Exit Function returns False with a reason pointing
             ' the user to another way to send the file.
@@ -75,7 +75,7 @@ Module FTPUpload
                 Exit Function
             End Try
             Try
-                fileStream.Write(excelFile, 0, excelFile.Length)
+                fileStream.Write(fileBytes, 0, fileBytes.Length)
             Finally
                 fileStream.Close()
             End Try

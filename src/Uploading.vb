@@ -32,10 +32,10 @@ Module Uploading
                 pPort = "587"
             End If
         End If
-        If providerName.ToUpper.StartsWith("OUTLOOK") Then
-            If providerName.ToUpper.Contains(".COM") OrElse providerName.ToUpper.Contains("365") Then
+        If providerName.StartsWith("OUTLOOK") Then
+            If providerName.Contains(".COM") OrElse providerName.Contains("365") Then
             End If
-        ElseIf providerName.ToUpper.StartsWith("GMAIL") Then
+        ElseIf providerName.StartsWith("GMAIL") Then
             ' The Gmail host is used only when the caller passed no host.
             If pHost = "" Then
                 pHost = "smtp.gmail.com"
